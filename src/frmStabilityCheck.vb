@@ -324,15 +324,15 @@ Public Class frmStabilityCheck
     End Sub
 
     ''' <summary>
-    ''' Returns the text after the last backslash. Without one, LastIndexOf gives -1 and the whole
-    ''' string is returned. Example: "Data: ...\run1.txt" gives "run1.txt".
+    ''' Returns the text after the last backslash or directory separator. Without one, LastIndexOfAny
+    ''' gives -1 and the whole string is returned. Example: "Data: ...\run1.txt" gives "run1.txt".
     ''' </summary>
     Private Function ArqName(ByVal FileName As String) As String
         Dim Cont As Integer
         Dim Name As String
 
         Try
-            Cont = FileName.LastIndexOf("\"c) + 1
+            Cont = FileName.LastIndexOfAny({"\"c, IO.Path.DirectorySeparatorChar}) + 1
             Name = FileName.Substring(Cont)
             Return Name
 

@@ -13,6 +13,7 @@ Public Class FileTests
             Dim Text As String = File.ReadAllText(Data)
             Assert.Contains("*** Stability Check ***", Text)
             Assert.EndsWith(vbNewLine & "#1 - 10" & vbNewLine & "2 - 12.5@en-US", Text)
+            Assert.Equal("Data: ...\run1.txt", Form.grbData.Text)
 
             Assert.StartsWith(My.Resources.strErro1a, Answering(Sub() Form.cmdOpen.PerformClick(), "OK").Single())
             Form.cmdCleanData.PerformClick()
