@@ -108,9 +108,9 @@ Public Class frmStabilityCheck
             ' the first Catch reports.
             Do
                 DataIndex = Me.lstData.Items(I).ToString
-                ' Item text is "N - value", and the value starts two characters after the last
+                ' Item text is "N - value", and the value starts two characters after the first
                 ' hyphen. Example: in "3 - 12.5" the hyphen is at 2, so J = 4 and "12.5" remains.
-                J = DataIndex.LastIndexOf("-"c) + 2
+                J = DataIndex.IndexOf("-"c) + 2
                 DataIndex = DataIndex.Remove(0, J)
                 ' CDbl reads with the current culture, which is why Applique rewrites both
                 ' separators to Sep on entry.
@@ -150,16 +150,16 @@ Public Class frmStabilityCheck
                 Do
                     Media1 += Data(D - I)
                     I += 1
-                Loop While I <> Sessions / 2
+                Loop While I <> Sessions \ 2
 
-                Media1 /= (Sessions / 2)
+                Media1 /= (Sessions \ 2)
 
                 Do
                     Media2 += Data(D - I)
                     I += 1
                 Loop While I <> Sessions
 
-                Media2 /= (Sessions / 2)
+                Media2 /= (Sessions - Sessions \ 2)
 
                 ' This is Double division, so a mean of zero yields Infinity or NaN rather than an
                 ' exception.
@@ -624,7 +624,6 @@ Public Class frmStabilityCheck
 
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                         Try
-                            Me.grbData.Text = strData & ": ...\" & ArqName(.FileName)
                             Total = My.Computer.FileSystem.ReadAllText(.FileName)
                             strBuffer = Total
                             ' The culture tag after the last '@' selects the language before the
@@ -643,6 +642,7 @@ Public Class frmStabilityCheck
                             ElseIf strBuffer = "en-US" Then
                                 ChangeLanguage_EN_US()
                             End If
+                            Me.grbData.Text = strData & ": ...\" & ArqName(.FileName)
 
                             D = Total.LastIndexOf("#"c) + 1
                             If D = 0 Then
@@ -766,6 +766,7 @@ Public Class frmStabilityCheck
             msg &= strLabelNewVersion & vbNewLine
             msg &= vbTab & LinkPage.Text
             MsgBox(msg)
+            LinkPage.Dispose()
         Catch Exp As Exception
             MsgBox(Exp.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try

@@ -13,6 +13,9 @@ Public Class CalculationTests
             Assert.Contains("Session 3 = 11;", Form.txtResult.Text)
             Assert.DoesNotContain("Session 2 ", Form.txtResult.Text)
             Assert.Contains("::: Index = 8.70% :::", Form.txtResult.Text)
+            Form.mtxtSessions.Text = "5"
+            Assert.Empty(Answering(Sub() Form.cmdCalculate.PerformClick()))
+            Assert.Contains("::: Index = 5.75% :::", Form.txtResult.Text)
         End Using
     End Sub
 

@@ -30,11 +30,17 @@ Public Class DataListTests
 
     <Fact>
     Public Sub Modify_ReplacesTheValueAndKeepsItsNumber()
-        Using Form As frmStabilityCheck = OpenMainForm()
+        Using Form As frmStabilityCheck = OpenMainForm(Sessions:="4", Sessions1:="3")
             AddValues(Form, "10", "20")
             Form.lstData.SelectedIndex = 1
             Answering(Sub() Form.cmdModify.PerformClick(), "=2,5")
             Assert.Equal({"1 - 10", "2 - 2.5"}, Items(Form))
+            AddValues(Form, "30", "40")
+            Form.lstData.SelectedIndex = 1
+            Answering(Sub() Form.cmdModify.PerformClick(), "=-2,5")
+            Form.chkSchoenfeld.Checked = False
+            Form.cmdCalculate.PerformClick()
+            Assert.Contains("Mean = 22.50", Form.txtResult.Text)
         End Using
     End Sub
 

@@ -19,6 +19,7 @@ Public Class FileTests
             Form.cmdCleanData.PerformClick()
             Answering(Sub() Form.cmdOpen.PerformClick(), "=" & Data)
             Assert.Equal({"1 - 10", "2 - 12.5"}, Items(Form))
+            Assert.Equal("Data: ...\run1.txt", Form.grbData.Text)
             Assert.False(Form.mnuToolsLang.Enabled)
         End Using
     End Sub
