@@ -48,7 +48,7 @@ Partial Class frmStabilityCheck
         Me.mtxtSessions = New System.Windows.Forms.MaskedTextBox()
         Me.chkSchoenfeld = New System.Windows.Forms.CheckBox()
         Me.cmdClose = New System.Windows.Forms.Button()
-        Me._lblDeveloper = New System.Windows.Forms.LinkLabel()
+        Me.lblDeveloper = New System.Windows.Forms.LinkLabel()
         Me.mnuMyMenu = New System.Windows.Forms.MenuStrip()
         Me.mnuFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuFileOpenData = New System.Windows.Forms.ToolStripMenuItem()
@@ -212,11 +212,11 @@ Partial Class frmStabilityCheck
         Me.cmdClose.Name = "cmdClose"
         Me.cmdClose.UseVisualStyleBackColor = True
         '
-        '_lblDeveloper
+        'lblDeveloper
         '
-        resources.ApplyResources(Me._lblDeveloper, "_lblDeveloper")
-        Me._lblDeveloper.Name = "_lblDeveloper"
-        Me._lblDeveloper.TabStop = True
+        resources.ApplyResources(Me.lblDeveloper, "lblDeveloper")
+        Me.lblDeveloper.Name = "lblDeveloper"
+        Me.lblDeveloper.TabStop = True
         '
         'mnuMyMenu
         '
@@ -396,7 +396,7 @@ Partial Class frmStabilityCheck
         Me.AcceptButton = Me.cmdAdd
         resources.ApplyResources(Me, "$this")
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.Controls.Add(Me._lblDeveloper)
+        Me.Controls.Add(Me.lblDeveloper)
         Me.Controls.Add(Me.cmdClose)
         Me.Controls.Add(Me.grbResult)
         Me.Controls.Add(Me.grbCriteria)
@@ -439,7 +439,7 @@ Partial Class frmStabilityCheck
     Friend WithEvents mtxtSessions1 As System.Windows.Forms.MaskedTextBox
     Friend WithEvents lblSessions1 As System.Windows.Forms.Label
     Friend WithEvents chkConsecSessions As System.Windows.Forms.CheckBox
-    Friend WithEvents _lblDeveloper As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblDeveloper As System.Windows.Forms.LinkLabel
     Friend WithEvents cmdAddItem As System.Windows.Forms.Button
     Friend WithEvents cmdModify As System.Windows.Forms.Button
     Friend WithEvents mnuMyMenu As System.Windows.Forms.MenuStrip

@@ -344,9 +344,9 @@ Public Class frmStabilityCheck
         End Try
     End Function
 
-    Private Sub _lblDeveloper_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles _lblDeveloper.LinkClicked
+    Private Sub lblDeveloper_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblDeveloper.LinkClicked
         Try
-            Me._lblDeveloper.LinkVisited = True
+            Me.lblDeveloper.LinkVisited = True
             System.Diagnostics.Process.Start("http://www.developer.example")
         Catch Exp As Exception
             MessageBox.Show(strLinkErr)

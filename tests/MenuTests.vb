@@ -20,9 +20,9 @@ Public Class MenuTests
         Using Form As frmStabilityCheck = OpenMainForm()
             Environment.SetEnvironmentVariable("PATH", Path.GetDirectoryName(TempFile("no-launcher")))
             Try
-                Dim Click As Action = Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form._lblDeveloper, {New LinkLabelLinkClickedEventArgs(Form._lblDeveloper.Links(0))})
+                Dim Click As Action = Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form.lblDeveloper, {New LinkLabelLinkClickedEventArgs(Form.lblDeveloper.Links(0))})
                 Assert.Equal(My.Resources.strLinkErr, Answering(Click, "OK").Single())
-                Assert.True(Form._lblDeveloper.LinkVisited)
+                Assert.True(Form.lblDeveloper.LinkVisited)
             Finally
                 Environment.SetEnvironmentVariable("PATH", SavedPath)
             End Try
