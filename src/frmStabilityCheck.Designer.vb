@@ -58,7 +58,7 @@ Partial Class frmStabilityCheck
         Me.mnuTools = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuToolsLang = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuToolsLangEN_US = New System.Windows.Forms.ToolStripMenuItem()
-        Me.mnuTollsLangPT_BR = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuToolsLangPT_BR = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuAbout = New System.Windows.Forms.ToolStripMenuItem()
         Me.cmdCalculate = New System.Windows.Forms.Button()
         Me.cmdCleanResult = New System.Windows.Forms.Button()
@@ -258,7 +258,7 @@ Partial Class frmStabilityCheck
         '
         'mnuToolsLang
         '
-        Me.mnuToolsLang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuToolsLangEN_US, Me.mnuTollsLangPT_BR})
+        Me.mnuToolsLang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuToolsLangEN_US, Me.mnuToolsLangPT_BR})
         Me.mnuToolsLang.Name = "mnuToolsLang"
         resources.ApplyResources(Me.mnuToolsLang, "mnuToolsLang")
         '
@@ -267,10 +267,10 @@ Partial Class frmStabilityCheck
         Me.mnuToolsLangEN_US.Name = "mnuToolsLangEN_US"
         resources.ApplyResources(Me.mnuToolsLangEN_US, "mnuToolsLangEN_US")
         '
-        'mnuTollsLangPT_BR
+        'mnuToolsLangPT_BR
         '
-        Me.mnuTollsLangPT_BR.Name = "mnuTollsLangPT_BR"
-        resources.ApplyResources(Me.mnuTollsLangPT_BR, "mnuTollsLangPT_BR")
+        Me.mnuToolsLangPT_BR.Name = "mnuToolsLangPT_BR"
+        resources.ApplyResources(Me.mnuToolsLangPT_BR, "mnuToolsLangPT_BR")
         '
         'mnuAbout
         '
@@ -449,7 +449,7 @@ Partial Class frmStabilityCheck
     Friend WithEvents mnuTools As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuToolsLang As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuToolsLangEN_US As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuTollsLangPT_BR As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsLangPT_BR As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuAbout As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator

@@ -787,7 +787,7 @@ Public Class frmStabilityCheck
         End Try
     End Sub
 
-    Private Sub mnuTollsLangPT_BR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTollsLangPT_BR.Click
+    Private Sub mnuToolsLangPT_BR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolsLangPT_BR.Click
         Try
             If Me.lstData.Items.Count <> 0 Then
                 Me.mnuToolsLang.Enabled = False
@@ -821,8 +821,8 @@ Public Class frmStabilityCheck
 
     Private Sub ChangeLanguage_EN_US()
         Dim F As New clsIdioma(Me, "en-US", Me.mnuMyMenu)
-        Me.mnuTollsLangPT_BR.Checked = False
-        Me.mnuTollsLangPT_BR.Image = My.Resources.flag_bra_ico1
+        Me.mnuToolsLangPT_BR.Checked = False
+        Me.mnuToolsLangPT_BR.Image = My.Resources.flag_bra_ico1
         Me.mnuToolsLangEN_US.Checked = True
         Me.mnuToolsLangEN_US.Image = Nothing
         ' Read after clsIdioma is built, so Sep follows the culture in effect from then on.
@@ -835,8 +835,8 @@ Public Class frmStabilityCheck
         Dim F As New clsIdioma(Me, "pt-BR", Me.mnuMyMenu)
         Me.mnuToolsLangEN_US.Checked = False
         Me.mnuToolsLangEN_US.Image = My.Resources.flag_us_ico1
-        Me.mnuTollsLangPT_BR.Checked = True
-        Me.mnuTollsLangPT_BR.Image = Nothing
+        Me.mnuToolsLangPT_BR.Checked = True
+        Me.mnuToolsLangPT_BR.Image = Nothing
         Sep = System.Windows.Forms.Application.CurrentCulture.NumberFormat.NumberDecimalSeparator
     End Sub
 

@@ -4,7 +4,7 @@ Public Class StartAndLanguageTests
     <Fact>
     Public Sub Load_RestoresTheStoredLanguageAndSessionCounts()
         Using Form As frmStabilityCheck = OpenMainForm("pt-BR", "8", "4")
-            Assert.True(Form.mnuTollsLangPT_BR.Checked)
+            Assert.True(Form.mnuToolsLangPT_BR.Checked)
             Assert.Equal("Adicionar", Form.cmdAdd.Text)
             Assert.Equal("8", Form.mtxtSessions.Text)
             Assert.Equal("4", Form.mtxtSessions1.Text)
@@ -25,11 +25,11 @@ Public Class StartAndLanguageTests
     <Fact>
     Public Sub Language_SwitchesTextsFlagAndSeparator_OnlyWhileTheListIsEmpty()
         Using Form As frmStabilityCheck = OpenMainForm()
-            Form.mnuTollsLangPT_BR.PerformClick()
+            Form.mnuToolsLangPT_BR.PerformClick()
             Assert.Equal("Calcular", Form.cmdCalculate.Text)
             Assert.Equal("&Ferramentas", Form.mnuTools.Text)
             Assert.Equal("Dados: ...\Arquivo.txt", Form.grbData.Text)
-            Assert.Null(Form.mnuTollsLangPT_BR.Image)
+            Assert.Null(Form.mnuToolsLangPT_BR.Image)
             Assert.NotNull(Form.mnuToolsLangEN_US.Image)
             AddValues(Form, "1.5")
             Assert.Equal({"1 - 1,5"}, Items(Form))
@@ -41,14 +41,14 @@ Public Class StartAndLanguageTests
             Form.cmdCleanData.PerformClick()
             Form.mnuToolsLangEN_US.PerformClick()
             Assert.Equal("Calculate", Form.cmdCalculate.Text)
-            Assert.NotNull(Form.mnuTollsLangPT_BR.Image)
+            Assert.NotNull(Form.mnuToolsLangPT_BR.Image)
         End Using
     End Sub
 
     <Fact>
     Public Sub Calculation_StoresLanguageAndCountsForTheNextStart()
         Using Form As frmStabilityCheck = OpenMainForm()
-            Form.mnuTollsLangPT_BR.PerformClick()
+            Form.mnuToolsLangPT_BR.PerformClick()
             AddValues(Form, "10", "12", "11", "13", "9", "12", "14", "10")
             Form.mtxtSessions.Text = "8"
             Form.mtxtSessions1.Text = "4"
