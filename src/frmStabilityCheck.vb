@@ -89,7 +89,6 @@ Public Class frmStabilityCheck
         Dim DataIndex As String
         Dim DataString As String
         Dim Prompt As String = ""
-        Dim PromptDiferencas As String = ""
         Dim J As Integer
         Dim Sessions As Integer
         Dim Sum As Double
@@ -242,13 +241,13 @@ Public Class frmStabilityCheck
 
             ' Both counts are parsed even when their box is unchecked, and an empty or non-numeric
             ' field throws InvalidCastException. The chart shows the larger count.
-            Dim Sessoes2 As Integer = CInt(Me.mtxtSessions.Text)
-            Dim Sessoes1 As Integer = CInt(Me.mtxtSessions1.Text)
+            Dim SessionsSchoenfeld As Integer = CInt(Me.mtxtSessions.Text)
+            Dim SessionsVariations As Integer = CInt(Me.mtxtSessions1.Text)
 
-            If Sessoes1 > Sessoes2 Then
-                Sessions = Sessoes1
+            If SessionsVariations > SessionsSchoenfeld Then
+                Sessions = SessionsVariations
             Else
-                Sessions = Sessoes2
+                Sessions = SessionsSchoenfeld
             End If
 
 
