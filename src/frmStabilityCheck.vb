@@ -597,15 +597,14 @@ Public Class frmStabilityCheck
     Private Sub OpenData()
 
         Dim Total As String
-        Dim DataBase As Integer = 0
+        Dim AtPosition As Integer = 0
         Dim D As Integer = 0
         Dim strBuffer As String
-        Dim strDataBuffer As String
         Dim Items() As String
 
         Try
 
-            Dim LinesTemp2() As String = {vbNewLine}
+            Dim LineBreak() As String = {vbNewLine}
             If Me.lstData.Items.Count = 0 Then
                 With OpenFileDialog1
                     .CheckFileExists = True 'Verifica se o arquivo existe
@@ -628,14 +627,14 @@ Public Class frmStabilityCheck
                             ' The culture tag after the last '@' selects the language before the
                             ' items are loaded. Tags other than pt-BR and en-US keep the current
                             ' language.
-                            DataBase = strBuffer.LastIndexOf("@"c) + 1 'Pegar o Idioma do arquivo!!!
-                            If DataBase = 0 Then
+                            AtPosition = strBuffer.LastIndexOf("@"c) + 1 'Pegar o Idioma do arquivo!!!
+                            If AtPosition = 0 Then
                                 MsgBox(strFileNoValid, MsgBoxStyle.Critical, strMsgOpenDataErr)
                                 Me.grbData.Text = strData & ": ...\" & strFile & ".txt"
                                 Exit Sub
                             End If
 
-                            strBuffer = strBuffer.Remove(0, DataBase)
+                            strBuffer = strBuffer.Remove(0, AtPosition)
                             If strBuffer = "pt-BR" Then
                                 ChangeLanguage_PT_BR()
                             ElseIf strBuffer = "en-US" Then
@@ -655,10 +654,10 @@ Public Class frmStabilityCheck
                             ' "2 - 5".
                             Total = Total.Remove(0, D)
 
-                            DataBase = Total.LastIndexOf("@"c)
+                            AtPosition = Total.LastIndexOf("@"c)
 
-                            Total = Total.Remove(DataBase)
-                            Items = Total.Split(LinesTemp2, StringSplitOptions.None)
+                            Total = Total.Remove(AtPosition)
+                            Items = Total.Split(LineBreak, StringSplitOptions.None)
 
                             ' Items are added as read, without renumbering or value checks.
                             Me.lstData.Items.AddRange(Items)
