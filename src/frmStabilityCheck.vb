@@ -451,8 +451,7 @@ Public Class frmStabilityCheck
                 ' The value replaces the selected item in place and keeps its number. Unlike
                 ' AddItem, it is not trimmed.
                 Applique(Msg)
-                DataITEM = Msg
-                DataITEM = DataITEM.Insert(0, (IndexSelect + 1) & " - ")
+                DataITEM = Msg.Insert(0, (IndexSelect + 1) & " - ")
                 Me.lstData.Items.Insert(IndexSelect, DataITEM)
                 Me.lstData.Items.RemoveAt(IndexSelect + 1)
                 Me.blnSaved = False
@@ -862,7 +861,7 @@ Public Class frmStabilityCheck
     Private Sub txtDataAdd_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDataAdd.TextChanged
         ' A lone separator becomes "0" followed by it, with the caret at the end.
         If Me.txtDataAdd.Text = CStr(Sep) Then
-            Me.txtDataAdd.Text = CStr(0) & Sep
+            Me.txtDataAdd.Text = "0" & Sep
             Me.txtDataAdd.SelectionStart = Len(Me.txtDataAdd.Text)
         Else
             If Not IsNumeric(Trim(Me.txtDataAdd.Text)) Then
