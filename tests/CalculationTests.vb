@@ -1,4 +1,4 @@
-''' <summary>The two criteria, their messages and the chart (jobs 7 to 9).</summary>
+''' <summary>The two criteria, their messages and the chart.</summary>
 Public Class CalculationTests
 
     Private Shared ReadOnly Example As String() = {"10", "12", "11", "13", "9", "12", "14", "10"}

@@ -1,4 +1,4 @@
-''' <summary>Adding, inserting, modifying, removing and clearing values (jobs 2 to 6).</summary>
+''' <summary>Adding, inserting, modifying, removing and clearing values.</summary>
 Public Class DataListTests
 
     <Fact>

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Saving and opening data, saving and clearing results (jobs 10 to 13).</summary>
+''' <summary>Saving and opening data, saving and clearing results.</summary>
 Public Class FileTests
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 
-''' <summary>About, the developer link and Exit (jobs 15 to 17).</summary>
+''' <summary>About, the developer link and Exit.</summary>
 Public Class MenuTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Start, the stored settings and the language switch (jobs 1, 14 and 18).</summary>
+''' <summary>Start, the stored settings and the language switch.</summary>
 Public Class StartAndLanguageTests
 
     <Fact>
